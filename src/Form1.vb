@@ -52,7 +52,7 @@ Public Class Form1
                         If strUsername <> Nothing And strPassword <> Nothing AndAlso strUsername.IndexOfAny(New Char() {"#"c, ControlChars.Cr, ControlChars.Lf}) = -1 AndAlso strPassword.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf}) = -1 Then
                             If blnExists = False Then
                                 fileWriter.WriteLine("")
-                                fileWriter.WriteLine("s" + strUsername + "#" + strPassword)
+                                fileWriter.WriteLine("s" + strUsername + "#" + HashPassword(strPassword, Nothing))
                                 MessageBox.Show(strUsername + " created", "Account Created")
                                 txtUsername.Text = ""
                                 txtPassword.Text = ""
@@ -88,7 +88,7 @@ Public Class Form1
                         If strUsername <> Nothing And strPassword <> Nothing AndAlso strUsername.IndexOfAny(New Char() {"#"c, ControlChars.Cr, ControlChars.Lf}) = -1 AndAlso strPassword.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf}) = -1 Then
                             If blnExists = False Then
                                 fileWriter.WriteLine("")
-                                fileWriter.WriteLine("n" + strUsername.ToUpper + "#" + strPassword.ToUpper)
+                                fileWriter.WriteLine("n" + strUsername.ToUpper + "#" + HashPassword(strPassword.ToUpper, Nothing))
                                 MessageBox.Show(strUsername + " created", "Account Created")
                                 txtUsername.Text = ""
                                 txtPassword.Text = ""
@@ -146,13 +146,13 @@ Public Class Form1
                         txtUsername.Text = ""
                         txtPassword.Text = ""
                         'The Not returns true if the strings fail against the inputs - admittedly definitely not the best way to do it
-                    ElseIf strPassword <> strFilePassword And strPassword.ToUpper <> strFilePassword Then
+                    ElseIf HashPassword(strPassword, strFilePassword) <> strFilePassword And HashPassword(strPassword.ToUpper, strFilePassword) <> strFilePassword Then
                         MessageBox.Show("Invalid Username or Password", "Login Failed")
                         txtUsername.Text = ""
                         txtPassword.Text = ""
                         'The strings line up with case sensitive, but may not be case sensitive
                     ElseIf strPasswordLine.Substring(0, 1) = "s" Then
-                        If strPassword = strFilePassword Then
+                        If HashPassword(strPassword, strFilePassword) = strFilePassword Then
                             Login(strUsername)
                             txtUsername.Text = ""
                             txtPassword.Text = ""
@@ -163,7 +163,7 @@ Public Class Form1
                         End If
                         'The account wasn't case sensitive
                     ElseIf strPasswordLine.Substring(0, 1) = "n" Then
-                        If strPassword.ToUpper = strFilePassword Then
+                        If HashPassword(strPassword.ToUpper, strFilePassword) = strFilePassword Then
                             Login(strUsername)
                             txtUsername.Text = ""
                             txtPassword.Text = ""
@@ -210,6 +210,24 @@ Public Class Form1
         LogOffToolStripMenuItem.Visible = True
         HomeToolStripMenuItem.Visible = True
     End Sub
+
+    'Passwords are stored as a salted PBKDF2 hash, "salt:hash" in Base64: strStored gives the salt, Nothing a new one.
+    'A stored password in no such form was written before passwords were hashed, and is compared as it is
+    Private Function HashPassword(ByVal strPassword As String, ByVal strStored As String) As String
+        Dim salt(15) As Byte
+        If strStored = Nothing Then
+            Using rng As New System.Security.Cryptography.RNGCryptoServiceProvider()
+                rng.GetBytes(salt)
+            End Using
+        ElseIf strStored.Length = 69 AndAlso strStored.IndexOf("==:") = 22 Then
+            salt = Convert.FromBase64String(strStored.Substring(0, 24))
+        Else
+            Return strPassword
+        End If
+        Using pbkdf2 As New System.Security.Cryptography.Rfc2898DeriveBytes(strPassword, salt, 100000, System.Security.Cryptography.HashAlgorithmName.SHA256)
+            Return Convert.ToBase64String(salt) + ":" + Convert.ToBase64String(pbkdf2.GetBytes(32))
+        End Using
+    End Function
 
     'UI Changes
 #Region "UI Changes"

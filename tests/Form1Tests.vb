@@ -73,15 +73,21 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SignUpCaseSensitiveWritesAccount()
-        Assert.Equal("Account Created", Submit("SignUp", "Alice", "Pw1"))
-        Assert.Contains("sAlice#Pw1", IO.File.ReadAllLines(accountFile))
+        Assert.Equal("Account Created", Submit("SignUp", "Alice", "Pass1word"))
+        Assert.StartsWith("sAlice#", IO.File.ReadAllText(accountFile).Trim())
+        Assert.DoesNotContain("Pass1word", IO.File.ReadAllText(accountFile))
         AssertHomeScreen()
+        Assert.Null(Submit("SignIn", "Alice", "Pass1word"))
+        Assert.Equal("Currently Signed In: Alice", Shown("lblCurrentlySignedIn"))
     End Sub
 
     <Fact>
     Public Sub SignUpNotCaseSensitiveWritesUpperCase()
-        Assert.Equal("Account Created", Submit("SignUp", "Bob", "pw2", False))
-        Assert.Contains("nBOB#PW2", IO.File.ReadAllLines(accountFile))
+        Assert.Equal("Account Created", Submit("SignUp", "Bob", "pass2word", False))
+        Assert.StartsWith("nBOB#", IO.File.ReadAllText(accountFile).Trim())
+        Assert.DoesNotContain("PASS2WORD", IO.File.ReadAllText(accountFile))
+        Assert.Null(Submit("SignIn", "bOb", "Pass2Word"))
+        Assert.Equal("Currently Signed In: bOb", Shown("lblCurrentlySignedIn"))
     End Sub
 
     <Fact>
