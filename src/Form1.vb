@@ -18,7 +18,7 @@ Public Class Form1
     Private Sub VerifyButtons_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSignUpVerify.Click, btnSignInVerify.Click
         Dim btn As Button = DirectCast(sender, Button)
         'reads the text boxes, but only stores the values in the correct variables if necessary
-        strUsername = txtUsername.Text
+        Dim strUsername As String = txtUsername.Text
         strPassword = txtPassword.Text
         Dim fileName As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\AccountInfo.txt"
         If Not System.IO.File.Exists(fileName) Then
@@ -194,6 +194,7 @@ Public Class Form1
     End Sub
 
     Private Sub Login(ByVal strUsername As String)
+        Me.strUsername = strUsername
         MenuStrip1.Visible = True
         btnSignIn.Hide()
         btnSignUp.Hide()

@@ -104,7 +104,7 @@ Public Class Form1Tests
         IO.File.WriteAllText(accountFile, "sAlice#Pw1")
         Submit("SignIn", "Alice", "Pw1")
         Assert.Null(ChooseOption("Home"))
-        Click(form.Controls("btnSignUp"))
+        Assert.Equal("Creation Failed", Submit("SignUp", "Bob", ""))
         Assert.Null(ChooseOption("Home"))
         AssertHomeScreen()
         Assert.Equal("Currently Signed In: Alice", Shown("lblCurrentlySignedIn"))
